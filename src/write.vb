@@ -13,9 +13,8 @@ Public Class write
         'Backpack
         i = &H50B0 + 4
         z = 0
-        ' The loop stops at 0x58AC, so only pairs 0 to 254 are written, pair z at 0x50B4 + 8z.
-        ' Entry 255 of backpack is not written back.
-        While i < &H58AC
+        ' Pairs 0 to 255 are written, pair z at 0x50B4 + 8z, where read takes them from.
+        While i < &H58B4
             Dim sprite(1) As Integer
             sprite = backpack(z)
             drive.Position = i
@@ -125,6 +124,7 @@ Public Class write
         'Char Levels
         drive.Position = &H1030
         For z = 0 To 4
+            drive.Position = &H1030 + 4 * z
             If character_L(z) <> -1 Then
                 drive.WriteInt32(character_L(z))
             End If
