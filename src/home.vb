@@ -112,6 +112,25 @@ Public Class home
         MessageBox.Show(Me, My.Resources.about & vbCrLf & My.Resources.bd_Info & vbCrLf & My.Resources.version, Text)
     End Sub
 
+    ''' <summary>
+    ''' True when the update server names a version other than this one, unless "Don't show this
+    ''' message again" was stored. An update server that can't be reached names none.
+    ''' </summary>
+    Public Function UpdateWanted() As Boolean
+        If GetSetting(Application.ExecutablePath, "Checkboxes", "CB1") = CStr(CheckState.Checked) Then Return False
+        Try
+            Using client As New Net.WebClient()
+                Return client.DownloadString(My.Settings.UpdateUrl).Trim() <> My.Resources.version
+            End Using
+        Catch ex As Net.WebException
+            Return False
+        End Try
+    End Function
+
+    Private Sub home_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If UpdateWanted() AndAlso New Update().ShowDialog(Me) = DialogResult.OK Then Run(Sub() Process.Start(My.Settings.DownloadUrl))
+    End Sub
+
     ''' <summary>Shows the selected character's picture, and the selected item in ItemPicker.</summary>
     Private Sub Grid_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackpackGrid.CurrentCellChanged, CharacterGrid.CurrentCellChanged
         Dim cell As DataGridViewCell = sender.CurrentCell
