@@ -7,22 +7,15 @@ Public Enum Endian
     Big
 End Enum
 
-Public Class Reader
-    Private ReadOnly stream As Stream
-    Private ReadOnly order As Endian
+''' <summary>What Reader and Writer share: a stream, its byte order and the position in it.</summary>
+Public MustInherit Class Channel
+    Protected ReadOnly stream As Stream
+    Protected ReadOnly order As Endian
 
-    Public Sub New(ByVal path As String, ByVal order As Endian, ByVal offset As Long, ByVal access As FileAccess, ByVal share As FileShare)
-        Me.New(New FileStream(path, FileMode.Open, access, share), order)
-        Position = offset
-    End Sub
-
-    Public Sub New(ByVal data As Byte(), ByVal order As Endian)
-        Me.New(New MemoryStream(data, False), order)
-    End Sub
-
-    Private Sub New(ByVal stream As Stream, ByVal order As Endian)
+    Protected Sub New(ByVal stream As Stream, ByVal order As Endian, ByVal offset As Long)
         Me.stream = stream
         Me.order = order
+        stream.Position = offset
     End Sub
 
     Public Property Position As Long
@@ -33,6 +26,23 @@ Public Class Reader
             stream.Position = value
         End Set
     End Property
+
+    ''' <summary>The stream is closed whatever the flag says.</summary>
+    Public Sub Close(Optional ByVal flag As Boolean = True)
+        stream.Close()
+    End Sub
+End Class
+
+Public Class Reader
+    Inherits Channel
+
+    Public Sub New(ByVal path As String, ByVal order As Endian, ByVal offset As Long, ByVal access As FileAccess, ByVal share As FileShare)
+        MyBase.New(New FileStream(path, FileMode.Open, access, share), order, offset)
+    End Sub
+
+    Public Sub New(ByVal data As Byte(), ByVal order As Endian)
+        MyBase.New(New MemoryStream(data, False), order, 0)
+    End Sub
 
     ''' <summary>Reads count bytes, or throws EndOfStreamException when fewer are left.</summary>
     Public Function ReadBytes(ByVal count As Integer) As Byte()
@@ -46,40 +56,19 @@ Public Class Reader
         If order = Endian.Little Then Array.Reverse(data)
         Return CInt(data(0)) << 24 Or CInt(data(1)) << 16 Or CInt(data(2)) << 8 Or data(3)
     End Function
-
-    ''' <summary>The stream is closed whatever the flag says.</summary>
-    Public Sub Close(Optional ByVal flag As Boolean = True)
-        stream.Close()
-    End Sub
 End Class
 
 Public Class Writer
-    Private ReadOnly stream As Stream
-    Private ReadOnly order As Endian
+    Inherits Channel
 
     Public Sub New(ByVal path As String, ByVal order As Endian, ByVal offset As Long, ByVal mode As FileMode, ByVal access As FileAccess, ByVal share As FileShare)
-        Me.New(New FileStream(path, mode, access, share), order)
-        Position = offset
+        MyBase.New(New FileStream(path, mode, access, share), order, offset)
     End Sub
 
     ''' <summary>Writes into the same array it is handed.</summary>
     Public Sub New(ByVal data As Byte(), ByVal order As Endian)
-        Me.New(New MemoryStream(data, True), order)
+        MyBase.New(New MemoryStream(data, True), order, 0)
     End Sub
-
-    Private Sub New(ByVal stream As Stream, ByVal order As Endian)
-        Me.stream = stream
-        Me.order = order
-    End Sub
-
-    Public Property Position As Long
-        Get
-            Return stream.Position
-        End Get
-        Set(ByVal value As Long)
-            stream.Position = value
-        End Set
-    End Property
 
     Public Sub WriteBytes(ByVal data As Byte())
         stream.Write(data, 0, data.Length)
@@ -93,9 +82,5 @@ Public Class Writer
         Dim data As Byte() = {CByte(value >> 24 And &HFF), CByte(value >> 16 And &HFF), CByte(value >> 8 And &HFF), CByte(value And &HFF)}
         If order = Endian.Little Then Array.Reverse(data)
         WriteBytes(data)
-    End Sub
-
-    Public Sub Close()
-        stream.Close()
     End Sub
 End Class
