@@ -44,7 +44,7 @@ Public Class home
         Dim data As Byte() = New extract().extractOBJ(path, ConCheck.Checked)
         Dim saveRead As New read()
         Dim flags = saveRead.char_enabled1(data), levels = saveRead.char_enabled2(data), stats = saveRead.char_stats(data)
-        Dim items = saveRead.euqiped_items(data), shadowLevels = saveRead.shadow_stats(data), misc = saveRead.miscR(data)
+        Dim items = saveRead.equiped_items(data), shadowLevels = saveRead.shadow_stats(data), misc = saveRead.miscR(data)
         BackpackGrid.Rows.Clear()
         For Each entry In saveRead.bpr(data)
             BackpackGrid.Rows.Add(entry(0), entry(1))

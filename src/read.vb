@@ -36,7 +36,7 @@ Public Class read
     ''' Each of the five characters has a record 0xCD0 (3280) bytes long. The 28 bytes of slot and
     ''' six items plus the 3252 byte skip land on the next character.
     ''' </summary>
-    Function euqiped_items(ByVal SVG As Byte())
+    Function equiped_items(ByVal SVG As Byte())
         Dim drive As PackageIO.Reader = New PackageIO.Reader(SVG, PackageIO.Endian.Big)
         Dim x As Integer
         Dim equipedTEMP(4)
