@@ -14,17 +14,17 @@ Public Class read
         ' 20656 to 22704 is 0x50B0 to 0x58B0, which is 2048 bytes or 256 steps, filling final(0)
         ' to final(255).
         While i < 22704
-            Dim sprite(1) As Integer
-            sprite(0) = 0
-            sprite(1) = 0
+            Dim entry(1) As Integer
+            entry(0) = 0
+            entry(1) = 0
             drive.Position = i
             drive.ReadInt32()
-            sprite(0) = drive.ReadInt32()
+            entry(0) = drive.ReadInt32()
             i = i + 4
             drive.Position = i
             drive.ReadInt32()
-            sprite(1) = drive.ReadInt32()
-            final(x) = sprite
+            entry(1) = drive.ReadInt32()
+            final(x) = entry
             x = x + 1
             i = i + 4
         End While

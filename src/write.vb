@@ -15,13 +15,13 @@ Public Class write
         z = 0
         ' Pairs 0 to 255 are written, pair z at 0x50B4 + 8z, where read takes them from.
         While i < &H58B4
-            Dim sprite(1) As Integer
-            sprite = backpack(z)
+            Dim entry(1) As Integer
+            entry = backpack(z)
             drive.Position = i
-            drive.WriteInt32(sprite(0))
+            drive.WriteInt32(entry(0))
             i = i + 4
             drive.Position = i
-            drive.WriteInt32(sprite(1))
+            drive.WriteInt32(entry(1))
             i = i + 4
             z = z + 1
         End While
