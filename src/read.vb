@@ -110,14 +110,14 @@ Public Class read
     Function char_enabled1(ByVal SVG As Byte())
         Dim drive As PackageIO.Reader = New PackageIO.Reader(SVG, PackageIO.Endian.Big)
         Dim x As Integer
-        Dim coverlevel(4) As Integer
+        Dim enabled(4) As Integer
         drive.Position = &H10E0
         For x = 0 To 4
-            coverlevel(x) = drive.ReadInt32()
+            enabled(x) = drive.ReadInt32()
             drive.Position = drive.Position + &HCCC
         Next
         drive.Close()
-        Return coverlevel
+        Return enabled
     End Function
     ''' <summary>
     ''' Unlike the others, these five Int32 are adjacent, from 0x1030 to 0x1043, with no
@@ -126,13 +126,13 @@ Public Class read
     Function char_enabled2(ByVal SVG As Byte())
         Dim drive As PackageIO.Reader = New PackageIO.Reader(SVG, PackageIO.Endian.Big)
         Dim x As Integer
-        Dim coverlevel(4) As Integer
+        Dim levels(4) As Integer
         drive.Position = &H1030
         For x = 0 To 4
-            coverlevel(x) = drive.ReadInt32()
+            levels(x) = drive.ReadInt32()
         Next
         drive.Close()
-        Return coverlevel
+        Return levels
     End Function
     ''' <summary>
     ''' The values come back as strings, and write_master converts them back to Int32, so they must
