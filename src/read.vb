@@ -85,7 +85,7 @@ Public Class read
     ''' character stride.
     ''' </summary>
     Function shadow_stats(ByVal SVG As Byte())
-        Dim i, c, x As Integer
+        Dim i, c As Integer
         Dim final(4)
 
         Dim drive As PackageIO.Reader = New PackageIO.Reader(SVG, PackageIO.Endian.Big)
@@ -140,7 +140,6 @@ Public Class read
     ''' </summary>
     Function miscR(ByVal SVG As Byte())
         Dim drive As PackageIO.Reader = New PackageIO.Reader(SVG, PackageIO.Endian.Big)
-        Dim x As Integer
         Dim cash(2) As String
         drive.Position = &H60AC
         cash(0) = drive.ReadInt32().ToString

@@ -122,7 +122,6 @@ Public Class write
         drive.WriteByte("255")
 
         'Char Levels
-        drive.Position = &H1030
         For z = 0 To 4
             drive.Position = &H1030 + 4 * z
             If character_L(z) <> -1 Then
